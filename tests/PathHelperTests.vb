@@ -3,14 +3,10 @@ Imports GridConvert
 Public Class PathHelperTests
 
     <Fact>
-    Public Sub SplitsAPathWithFolders()
+    Public Sub SplitsAPathWithFoldersAndABareName()
         Assert.Equal("grid.txt", modFunctions.GETFILENAME("C:\data\grid.txt"))
         Assert.Equal("C:\data\", modFunctions.GETPATH("C:\data\grid.txt"))
         Assert.Equal(".txt", modFunctions.GETEXT("C:\data\grid.txt"))
-    End Sub
-
-    <Fact>
-    Public Sub SplitsABareName()
         Assert.Equal("grid.txt", modFunctions.GETFILENAME("grid.txt"))
         Assert.Equal("", modFunctions.GETPATH("grid.txt"))
         Assert.Equal(".txt", modFunctions.GETEXT("grid.txt"))
