@@ -13,8 +13,8 @@ Public Class PathHelperTests
     End Sub
 
     <Fact>
-    Public Sub GetExtRejectsANameWithoutADot()
-        Assert.Throws(Of ArgumentException)(Function() modFunctions.GETEXT("grid"))
+    Public Sub GetExtGivesNoExtensionForANameWithoutADot()
+        Assert.Equal("", modFunctions.GETEXT("grid"))
     End Sub
 
 End Class

@@ -14,8 +14,8 @@ Module modFunctions
     End Function
     Public Function GETEXT(ByVal filename As String) As String
         Dim stext As String
-        ' Result includes the dot, e.g. ".txt"; a name without a dot gives start 0, which Mid
-        ' rejects.
+        ' Result includes the dot, e.g. ".txt"; a name without a dot has no extension.
+        If InStrRev(filename, ".") = 0 Then Return ""
         stext = Mid(filename, InStrRev(filename, "."), Len(filename))
         GETEXT = stext
     End Function
