@@ -9,7 +9,7 @@ Public Class frmAbout
 
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAboutOK.Click
+    Private Sub btnAboutOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAboutOK.Click
         ' Hides rather than closes, so the form is not disposed and can be shown again.
         Me.Hide()
     End Sub
