@@ -35,10 +35,7 @@ Public Class FileSystemTree
 
     Protected Function getDrives()
         Dim moSearcher As New System.Management.ManagementObjectSearcher("SELECT * From Win32_LogicalDisk ")
-        Dim moCollection As ManagementObjectCollection = moSearcher.Get
-
-
-        Return moCollection
+        Return moSearcher.Get
     End Function
     Private Sub populateChildren(ByVal oNode As TreeNode)
         Dim oSubnode As TreeNode
@@ -54,7 +51,6 @@ Public Class FileSystemTree
         ' Nodes already filled are left alone, so re-expanding never adds duplicates. Changing
         ' isFoldersOnly only affects nodes filled afterwards.
         If oNode.Nodes.Count > 0 Then Exit Sub
-        Dim bKeepGoing As Boolean = True
         Dim sDirectories() As String
         Dim sFiles() As String
 
@@ -64,7 +60,7 @@ Public Class FileSystemTree
         Dim strPath As String = Replace(oNode.FullPath, oNode.Parent.FullPath & "\", "")
         Try
             ' A drive with no media fails this test and keeps no children.
-            If Directory.Exists(strPath) = bKeepGoing Then
+            If Directory.Exists(strPath) Then
                 sDirectories = Directory.GetDirectories(strPath)
                 sFiles = Directory.GetFiles(strPath)
                 Array.Sort(sDirectories)
