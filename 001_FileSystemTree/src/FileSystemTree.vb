@@ -103,7 +103,7 @@ Public Class FileSystemTree
         TextBox1.Text = strNodePath
         TextBox1.SelectionStart = Len(TextBox1.Text)
     End Sub
-    Private Sub UserControl1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FileSystemTree_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Cursor.Current = Cursors.WaitCursor
         Application.DoEvents()
         Me.TreeView1.Nodes.Clear()
@@ -113,8 +113,8 @@ Public Class FileSystemTree
         Me.TreeView1.SelectedNode = Me.TreeView1.Nodes(0)
         Dim mnodes As TreeNodeCollection = Me.TreeView1.Nodes(0).Nodes
         Dim driveQRY As System.Management.ManagementObjectCollection = getDrives()
-        For Each objvey As ManagementObject In driveQRY
-            Dim drvType As String = objvey.Item("DriveType").ToString
+        For Each objDrive As ManagementObject In driveQRY
+            Dim drvType As String = objDrive.Item("DriveType").ToString
             Dim nodx As New TreeNode
             '2 = removable disk
             Select Case CInt(drvType)
@@ -136,7 +136,7 @@ Public Class FileSystemTree
             End Select
             ' WMI returns "C:", and the trailing "\" makes directory calls use the drive root
             ' rather than the drive's current folder.
-            nodx.Text = objvey.Item("Name").ToString & "\"
+            nodx.Text = objDrive.Item("Name").ToString & "\"
             mnodes.Add(nodx)
         Next
         ' Expanding the root raises BeforeExpand, which fills each drive node.
@@ -156,21 +156,21 @@ Public Class FileSystemTree
     End Function
 
     Private Sub TextBox1_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox1.TextChanged
-        Dim TreeNode As TreeNode
-        For Each TreeNode In Me.TreeView1.SelectedNode.Nodes
+        Dim oNode As TreeNode
+        For Each oNode In Me.TreeView1.SelectedNode.Nodes
             ' Only direct children of the selected node match, by full path, ignoring case.
-            If LCase(TreeNode.Text) = LCase(TextBox1.Text) Then
-                TreeNode.Expand()
-                Me.TreeView1.SelectedNode = TreeNode
+            If LCase(oNode.Text) = LCase(TextBox1.Text) Then
+                oNode.Expand()
+                Me.TreeView1.SelectedNode = oNode
                 Exit For
             End If
         Next
     End Sub
-    Private Sub wait(ByVal numsecs As Integer)
+    Private Sub wait(ByVal milliseconds As Integer)
         Dim DateStart As Date
         DateStart = Now()
-        ' numsecs is counted as milliseconds, and the loop holds the UI thread until it ends.
-        Do While DateStart.AddMilliseconds(numsecs) > Now()
+        ' The loop holds the UI thread until it ends.
+        Do While DateStart.AddMilliseconds(milliseconds) > Now()
         Loop
     End Sub
 End Class
